@@ -40,9 +40,9 @@ Public Class MyBtn
         objRect.Height -= 1
 
         If IsMouseOver Then
-            g.DrawRectangle(New Pen(Color.Black), objRect)
+            g.DrawRectangle(Pens.Black, objRect)
         Else
-            g.DrawRectangle(New Pen(Color.Gray), objRect)
+            g.DrawRectangle(Pens.Gray, objRect)
         End If
 
         ' Needs a parent control when painted; the bold copy is disposed after drawing.
