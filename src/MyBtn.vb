@@ -26,7 +26,7 @@ Public Class MyBtn
     Private Sub MyBtn_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
         Dim g As Graphics
-        Dim objRect As New Rectangle
+        Dim objRect As Rectangle
         Dim fnt As Font
         Dim pt As PointF
         Dim sz As SizeF
