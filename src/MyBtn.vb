@@ -55,8 +55,6 @@ Public Class MyBtn
         g.DrawString(Me.Text, fnt, IIf(Me.Enabled, Brushes.Black, Brushes.Gray), pt)
         fnt.Dispose()
 
-        g = Nothing
-
     End Sub
 
     Private Sub MyBtn_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
